@@ -10,7 +10,7 @@ Public Class frmMain
         Dim text As String = txtContent.Text
 
         ' Split the text into lines
-        Dim lines() As String = text.Split(New String() {Environment.NewLine}, StringSplitOptions.None)
+        Dim lines() As String = text.Split(New String() {ControlChars.CrLf, Environment.NewLine}, StringSplitOptions.None)
 
         ' Check if the lines array has at least one element
         If lines.Length > 0 Then
