@@ -379,7 +379,11 @@ Public Class frmLogin
 
         Else
 
-            Process.Start(URL)
+            Try
+                Process.Start(URL)
+            Catch ' Mono finds no shell handler for an address
+                Process.Start("xdg-open", URL)
+            End Try
 
         End If
 

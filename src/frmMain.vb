@@ -586,7 +586,11 @@ Public Class frmMain
             End Try
         Else
             ' Browse using default browser
-            Process.Start(URL)
+            Try
+                Process.Start(URL)
+            Catch ' Mono finds no shell handler for an address
+                Process.Start("xdg-open", URL)
+            End Try
         End If
     End Sub
 

@@ -54,3 +54,20 @@ Module UI
         End While
     End Sub
 End Module
+
+''' <summary>What the stand-in browser (stubs/xdg-open, first on PATH) was given.</summary>
+Module Browser
+    Function LogPath() As String
+        Dim folder = Environment.GetEnvironmentVariable("PATH").Split(":"c).First(Function(d) File.Exists(Path.Combine(d, "xdg-open")))
+        Return Path.Combine(folder, "browser.log")
+    End Function
+
+    ''' <summary>Runs the action and waits until the stand-in browser has been given the address.</summary>
+    Function Opened(address As String, action As Action) As Boolean
+        Dim log = LogPath()
+        File.Delete(log)
+        action()
+        PumpUntil(Function() File.Exists(log) AndAlso File.ReadAllText(log).Contains(address))
+        Return File.Exists(log) AndAlso File.ReadAllLines(log).Contains(address)
+    End Function
+End Module
