@@ -198,6 +198,7 @@ Public Class frmMain
     Private Sub frmMain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim loginForm = New frmLogin
         loginForm.ShowDialog()
+        Me.Enabled = True ' Mono leaves this form disabled when the dialog ends by Hide
         lblCurrentVersion.Text = Variables.Globals.Girsa
         picTitle.Load("https://www.calranix.example/progrun/alifast/koteret.png")
         lblHodaaot.Text = "Messages for " & Variables.Globals.FullName

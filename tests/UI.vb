@@ -45,9 +45,9 @@ Module UI
         Return texts
     End Function
 
-    ''' <summary>Pumps the message loop until the condition holds or ten seconds pass.</summary>
-    Sub PumpUntil(condition As Func(Of Boolean))
-        Dim limit = DateTime.Now.AddSeconds(10)
+    ''' <summary>Pumps the message loop until the condition holds or the seconds pass.</summary>
+    Sub PumpUntil(condition As Func(Of Boolean), Optional seconds As Integer = 10)
+        Dim limit = DateTime.Now.AddSeconds(seconds)
         While Not condition() AndAlso DateTime.Now < limit
             Application.DoEvents()
             Threading.Thread.Sleep(20)
@@ -69,5 +69,52 @@ Module Browser
         action()
         PumpUntil(Function() File.Exists(log) AndAlso File.ReadAllText(log).Contains(address))
         Return File.Exists(log) AndAlso File.ReadAllLines(log).Contains(address)
+    End Function
+End Module
+
+''' <summary>The service stand-in (stubs/start): its data and the mails in its log.</summary>
+Module Service
+    Function Sql(statement As String) As String
+        Using client As New Net.WebClient()
+            Return client.DownloadString("https://service.example/shorashim/haretzsql.php?sqlqu=" & statement)
+        End Using
+    End Function
+
+    ''' <summary>Runs the action and returns what the stand-in's log gained meanwhile: the mails it relayed.</summary>
+    Function Mails(action As Action) As String
+        Dim log = Path.Combine(Path.GetDirectoryName(Browser.LogPath()), "service.log")
+        Dim before = File.ReadAllText(log).Length
+        action()
+        Return File.ReadAllText(log).Substring(before)
+    End Function
+
+    ''' <summary>Empties tblUser, adds one user, and sets the program's globals as a new start has them.</summary>
+    Sub OnlyUser(email As String, password As String, name As String, status As String, endDate As DateTime)
+        Sql("DELETE FROM tblUser")
+        Sql("INSERT INTO tblUser (emailaddress, fullname, password, softname, userstatus, startdate, enddate, sninternal) VALUES ('" &
+            email & "', '" & name & "', '" & password & "', 'AliFast', '" & status & "', '2020/01/01', '" & endDate.ToString("yyyy/MM/dd") & "', 'x')")
+        Variables.Globals.Tochna = "AliFast"
+        Variables.Globals.UserStatus = "Demo"
+        Variables.Globals.PirsometClick = 0
+    End Sub
+
+    ''' <summary>Logs in through the login window's fields and button.</summary>
+    Function LogIn(window As Form, email As String, password As String) As List(Of String)
+        Ctl(Of TextBox)(window, "txtEmailAddress").Text = email
+        Ctl(Of TextBox)(window, "txtPassword").Text = password
+        Return Answer(Sub() Raise(window, "btnLogIn"))
+    End Function
+
+    ''' <summary>Shows a new main window; its login dialog is answered with the email and password.</summary>
+    Function StartMain(email As String, password As String) As frmMain
+        Dim main As New frmMain()
+        Answer(Sub() main.Show(), Sub(f)
+                                      If TypeOf f Is frmLogin Then
+                                          Ctl(Of TextBox)(f, "txtEmailAddress").Text = email
+                                          Ctl(Of TextBox)(f, "txtPassword").Text = password
+                                          f.BeginInvoke(Sub() Raise(f, "btnLogIn"))
+                                      End If
+                                  End Sub)
+        Return main
     End Function
 End Module
