@@ -295,9 +295,7 @@ Public Class frmLogin
                         responseSend = responseSend.Replace("<br>", vbCrLf)
 
                         Dim strValues As String() = responseSend.Split(New String() {vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
-                        For Each strValue As String In strValues
-                            Sisma = strValue
-                        Next
+                        Sisma = strValues(3)
                     End Using
                 Else
                     MessageBox.Show("This email: " & EmailAddress & " is not exists in database")
