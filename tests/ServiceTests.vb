@@ -85,7 +85,7 @@ Public Class ServiceTests
                          main.lstAdsInSoftware.Items.Cast(Of String))
             Assert.True(main.btnGo.Enabled)
             Assert.False(Ctl(Of LinkLabel)(main, "lnlContact").Visible)
-            Answer(Sub() main.Close())
+            Assert.DoesNotContain("Mail to:", Mails(Sub() Answer(Sub() main.Close())))
         End Using
     End Sub
 
@@ -106,6 +106,7 @@ Public Class ServiceTests
     Sub Rotating_ad_shows_at_the_half_minute_and_its_picture_opens_its_address()
         OnlyUser("noa@mail.example", "pass1", "Noa Cohen", "Lifetime", DateTime.Today.AddYears(20))
         Using main = StartMain("noa@mail.example", "pass1")
+            main.lblAdClickHere.Text = ""
             PumpUntil(Function() main.lblAdClickHere.Text = "Click here for more details", 35)
             Assert.Contains(DateTime.Now.Second, {0, 1, 30, 31})
             Dim ads = main.lstAdsInSoftware.Items.Cast(Of String).ToList()
