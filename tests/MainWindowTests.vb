@@ -130,6 +130,15 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Sub Contact_Us_shows_the_note_then_opens_the_contact_page()
+        Using main As New frmMain()
+            Dim texts As List(Of String) = Nothing
+            Assert.True(Browser.Opened("https://best.calranix.example/contact/", Sub() texts = Answer(Sub() Raise(main, "lnlContact", "LinkClicked"))))
+            Assert.Equal({"When filling out the contact form, please indicate the name of the software and the email with which you are registered."}, texts)
+        End Using
+    End Sub
+
+    <Fact>
     Sub Clear_All_empties_the_fields_and_the_picture()
         Using main As New frmMain()
             main.txtAffLink.Text = "https://s.click.example/e/abc"
