@@ -132,9 +132,7 @@ Public Class MainWindowTests
     <Fact>
     Sub Contact_Us_shows_the_note_then_opens_the_contact_page()
         Using main As New frmMain()
-            Dim texts As List(Of String) = Nothing
-            Assert.True(Browser.Opened("https://best.calranix.example/contact/", Sub() texts = Answer(Sub() Raise(main, "lnlContact", "LinkClicked"))))
-            Assert.Equal({"When filling out the contact form, please indicate the name of the software and the email with which you are registered."}, texts)
+            Browser.AssertContactUs(main, "https://best.calranix.example/contact/")
         End Using
     End Sub
 

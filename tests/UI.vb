@@ -70,6 +70,13 @@ Module Browser
         PumpUntil(Function() File.Exists(log) AndAlso File.ReadAllText(log).Contains(address))
         Return File.Exists(log) AndAlso File.ReadAllLines(log).Contains(address)
     End Function
+
+    ''' <summary>Contact Us of either window: its note, then the contact page in the browser.</summary>
+    Sub AssertContactUs(form As Form, address As String)
+        Dim texts As List(Of String) = Nothing
+        Assert.True(Opened(address, Sub() texts = Answer(Sub() Raise(form, "lnlContact", "LinkClicked"))))
+        Assert.Equal({"When filling out the contact form, please indicate the name of the software and the email with which you are registered."}, texts)
+    End Sub
 End Module
 
 ''' <summary>The service stand-in (stubs/start): its data and the mails in its log.</summary>
