@@ -37,7 +37,7 @@ Public Class frmLogin
                 Sisma = txtPassword.Text.Trim()
                 sqlSend = "SELECT * FROM tblUser WHERE (emailaddress = '" & SqlText(EmailAddress) & "') AND (password = '" & SqlText(Sisma) & "') AND (softname = '" & Tochna & "')"
                 Try
-                    urlSend = "https://service.example/userlogin.php?sqlqu=" & sqlSend
+                    urlSend = "https://service.example/userlogin.php?sqlqu=" & Uri.EscapeDataString(sqlSend)
 
                     Using checkUser As New WebClient()
                         responseSend = checkUser.DownloadString(urlSend)
@@ -164,13 +164,19 @@ Public Class frmLogin
                     MessageBox.Show("The password must be a minimum of 4 characters")
                 Else
                     Me.Cursor = Cursors.WaitCursor
-                    EmailAddress = txtEmailAddressNew.Text
-                    Sisma = txtPasswordNew.Text
+                    EmailAddress = txtEmailAddressNew.Text.Trim()
+                    Sisma = txtPasswordNew.Text.Trim()
                     FullName = txtFullName.Text
                     sqlSend = "SELECT * FROM tblUser WHERE (emailaddress = '" & SqlText(EmailAddress) & "') AND (softname = '" & Tochna & "')"
-                    Dim urlCheck As String = "https://service.example/userlogin.php?sqlqu=" & sqlSend
+                    Dim urlCheck As String = "https://service.example/userlogin.php?sqlqu=" & Uri.EscapeDataString(sqlSend)
                     Dim client As New WebClient()
-                    responseSend = client.DownloadString(urlCheck)
+                    Try
+                        responseSend = client.DownloadString(urlCheck)
+                    Catch
+                        MessageBox.Show("Online connection failed")
+                        Me.Cursor = Cursors.Default
+                        Exit Sub
+                    End Try
                     If responseSend <> "Invalid" Then
                         MessageBox.Show("New registration failed. the email: " + EmailAddress + " already exists in this software")
                         pnlNewRegistration.Visible = False
@@ -221,14 +227,14 @@ Public Class frmLogin
                     End Select
 
                     sqlSend = "INSERT INTO tblUser (emailaddress, fullname, password, softname, userstatus, startdate, enddate, sninternal) VALUES ('" & SqlText(EmailAddress) & "', '" & SqlText(FullName) & "', '" & SqlText(Sisma) & "', '" & Tochna & "', '" & UserStatus & "', '" & StartDate & "', '" & EndDate & "', '" & SnInternal & "')"
-                    urlSend = "https://service.example/newuserlogin.php?sqlqu=" & sqlSend
+                    urlSend = "https://service.example/newuserlogin.php?sqlqu=" & Uri.EscapeDataString(sqlSend)
                     responseSend = client.DownloadString(urlSend)
                     If responseSend = "New record" Then
                         MessageBox.Show("Registration has been successfully completed")
                         Dim nosyEmail As String = "Welcome to the software " & Tochna
                         Dim nosyTwoDiscription As String = "Enjoy the software " & Tochna & ". The password is: " & Sisma
                         Dim emailFrom As String = SoftwareEmailName & "<" & SoftwareEmail & ">"
-                        sqlSend = "emailto=" & EmailAddress & "&emailsubject=" & nosyEmail & "&emailmessage=" & nosyTwoDiscription & "&emailfrom=" & emailFrom
+                        sqlSend = "emailto=" & Uri.EscapeDataString(EmailAddress) & "&emailsubject=" & Uri.EscapeDataString(nosyEmail) & "&emailmessage=" & Uri.EscapeDataString(nosyTwoDiscription) & "&emailfrom=" & Uri.EscapeDataString(emailFrom)
                         urlSend = "https://service.example/doar.php?" & sqlSend
                         responseSend = client.DownloadString(urlSend)
                         If responseSend = "Email sent!" Then
@@ -244,7 +250,7 @@ Public Class frmLogin
                         nosyTwoDiscriptionTwo = nosyTwoDiscriptionTwo & "Full Name: " & FullName & Environment.NewLine
 
                         Dim emailFromTwo As String = SoftwareEmailName & "<" & SoftwareEmail & ">"
-                        sqlSend = "emailto=" & SoftwareEmail & "&emailsubject=" & nosyEmailTwo & "&emailmessage=" & nosyTwoDiscriptionTwo & "&emailfrom=" & emailFromTwo
+                        sqlSend = "emailto=" & Uri.EscapeDataString(SoftwareEmail) & "&emailsubject=" & Uri.EscapeDataString(nosyEmailTwo) & "&emailmessage=" & Uri.EscapeDataString(nosyTwoDiscriptionTwo) & "&emailfrom=" & Uri.EscapeDataString(emailFromTwo)
                         urlSend = "https://service.example/doar.php?" & sqlSend
                         responseSend = client.DownloadString(urlSend)
                         pnlLogin.Visible = True
@@ -285,8 +291,13 @@ Public Class frmLogin
             Else
                 EmailAddress = txtEmailAddress.Text
                 sqlSend = "SELECT * FROM tblUser WHERE (emailaddress = '" & SqlText(EmailAddress) & "') AND (softname = '" & Tochna & "')"
-                urlSend = "https://service.example/userlogin.php?sqlqu=" & sqlSend
-                responseSend = client.DownloadString(urlSend)
+                urlSend = "https://service.example/userlogin.php?sqlqu=" & Uri.EscapeDataString(sqlSend)
+                Try
+                    responseSend = client.DownloadString(urlSend)
+                Catch
+                    MessageBox.Show("Online connection failed")
+                    Exit Sub
+                End Try
                 If responseSend <> "Invalid" Then
                     Using webClient As New WebClient()
                         responseSend = webClient.DownloadString(urlSend)
@@ -312,7 +323,7 @@ Public Class frmLogin
                 Dim emailSubject As String = "Your Password for " & Tochna & " Software"
                 Dim emailMessage As String = "This is your password for " & Tochna & " Software: " & Sisma
                 Dim emailFrom As String = SoftwareEmailName & " <" & SoftwareEmail & ">"
-                sqlSend = "emailto=" & EmailAddress & "&emailsubject=" & emailSubject & "&emailmessage=" & emailMessage & "&emailfrom=" & emailFrom
+                sqlSend = "emailto=" & Uri.EscapeDataString(EmailAddress) & "&emailsubject=" & Uri.EscapeDataString(emailSubject) & "&emailmessage=" & Uri.EscapeDataString(emailMessage) & "&emailfrom=" & Uri.EscapeDataString(emailFrom)
                 urlSend = "https://service.example/doar.php?" & sqlSend
                 responseSend = client.DownloadString(urlSend)
                 If responseSend = "Email sent!" Then

@@ -33,6 +33,7 @@ Public Class LoginWindowTests
             Assert.True(Ctl(Of Panel)(window, "pnlNewRegistration").Visible)
             Assert.False(Ctl(Of Panel)(window, "pnlLogin").Visible)
             Assert.Equal("dan@mail.example", Ctl(Of TextBox)(window, "txtEmailAddressNew").Text)
+            Offline(Sub() Assert.Equal({"Online connection failed"}, Answer(Sub() Raise(window, "lnkForgotPassword", "LinkClicked"))))
         End Using
     End Sub
 

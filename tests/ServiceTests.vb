@@ -56,6 +56,12 @@ Public Class ServiceTests
         Assert.Contains("Mail to: tal@mail.example" & NL & "Subject: Welcome to the software AliFast" & NL & "Message: Enjoy the software AliFast. The password is: pass1", mailed)
         Assert.Contains("Mail to: info@softwares.example" & NL & "Subject: New registration for the software AliFast" & NL &
                         "Message: New registration for the software AliFast" & NL & "Email: tal@mail.example" & NL & "Full Name: Tal Gil", mailed)
+
+        Sql("DELETE FROM tblUser WHERE userstatus = 'Demo'")
+        Using window As New frmLogin()
+            Assert.Equal({"Registration has been successfully completed", "An email has been sent to you right now."}, Register(window, "tal+shop@mail.example", "p+ss#1&", "Tal & Gil"))
+        End Using
+        Assert.Equal("tal+shop@mail.example<br>Tal & Gil<br>p+ss#1&<br>", Sql("SELECT emailaddress, fullname, password FROM tblUser WHERE userstatus = 'Demo'"))
     End Sub
 
     <Fact>
@@ -70,6 +76,10 @@ Public Class ServiceTests
             Assert.Equal({"You can't register to the software without payment first"}, Register(window, "gal@mail.example", "pass1", "Gal Gil"))
         End Using
         Assert.Equal("Invalid", Sql("SELECT * FROM tblUser WHERE emailaddress = 'gal@mail.example'"))
+        Using window As New frmLogin()
+            Offline(Sub() Assert.Equal({"Online connection failed"}, Register(window, "gal@mail.example", "pass1", "Gal Gil")))
+            Assert.Equal(Cursors.Default, window.Cursor)
+        End Using
     End Sub
 
     <Fact>

@@ -83,7 +83,7 @@ End Module
 Module Service
     Function Sql(statement As String) As String
         Using client As New Net.WebClient()
-            Return client.DownloadString("https://service.example/shorashim/haretzsql.php?sqlqu=" & statement)
+            Return client.DownloadString("https://service.example/shorashim/haretzsql.php?sqlqu=" & Uri.EscapeDataString(statement))
         End Using
     End Function
 
@@ -94,6 +94,16 @@ Module Service
         action()
         Return File.ReadAllText(log).Substring(before)
     End Function
+
+    ''' <summary>Runs the action while the service fails each query of its users, as when it can't be reached.</summary>
+    Sub Offline(action As Action)
+        Sql("ALTER TABLE tblUser RENAME TO tblOffline")
+        Try
+            action()
+        Finally
+            Sql("ALTER TABLE tblOffline RENAME TO tblUser")
+        End Try
+    End Sub
 
     ''' <summary>Empties tblUser, adds one user, and sets the program's globals as a new start has them.</summary>
     Sub OnlyUser(email As String, password As String, name As String, status As String, endDate As DateTime)
