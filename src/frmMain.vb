@@ -95,6 +95,7 @@ Public Class frmMain
             End If
 
             Dim filePath As String = Path.Combine(folderPath, "fblink.txt")
+            If File.Exists(Path.Combine(Application.StartupPath, "fblink.txt")) Then filePath = Path.Combine(Application.StartupPath, "fblink.txt") ' the file that KraFbLink reads first
 
             Using writer As New StreamWriter(filePath)
                 writer.WriteLine(linkValue)
@@ -200,7 +201,10 @@ Public Class frmMain
         loginForm.ShowDialog()
         Me.Enabled = True ' Mono leaves this form disabled when the dialog ends by Hide
         lblCurrentVersion.Text = Variables.Globals.Girsa
-        picTitle.Load("https://www.calranix.example/progrun/alifast/koteret.png")
+        Try
+            picTitle.Load("https://www.calranix.example/progrun/alifast/koteret.png")
+        Catch ex As Exception
+        End Try
         lblHodaaot.Text = "Messages for " & Variables.Globals.FullName
         lblAdTitle.Text = ""
         lblAdClickHere.Text = ""
@@ -243,16 +247,19 @@ Public Class frmMain
 
     Private Sub KraHodaaot()
         txtHodaaot.Text = ""
-        Using wb = New WebClient()
-            wb.Encoding = System.Text.Encoding.UTF8
-            Variables.Globals.responseSend = wb.DownloadString("https://www.calranix.example/progrun/alifast/hodaaot-tochna.txt")
-            Variables.Globals.responseSend = Variables.Globals.responseSend.Replace("<br>", vbCrLf)
+        Try
+            Using wb = New WebClient()
+                wb.Encoding = System.Text.Encoding.UTF8
+                Variables.Globals.responseSend = wb.DownloadString("https://www.calranix.example/progrun/alifast/hodaaot-tochna.txt")
+                Variables.Globals.responseSend = Variables.Globals.responseSend.Replace("<br>", vbCrLf)
 
-            Dim lines() = Variables.Globals.responseSend.Split(vbCrLf)
-            For Each line In lines
-                txtHodaaot.Text += line
-            Next
-        End Using
+                Dim lines() = Variables.Globals.responseSend.Split({vbCrLf}, StringSplitOptions.None)
+                For Each line In lines
+                    txtHodaaot.Text += line & vbCrLf
+                Next
+            End Using
+        Catch ex As Exception
+        End Try
     End Sub
 
     Dim client As New System.Net.WebClient
@@ -633,7 +640,7 @@ Public Class frmMain
             If File.Exists(filePathLocal) Then
                 ' Use the existing file in the application's directory
                 Using writer As New StreamWriter(filePathLocal)
-                    writer.WriteLine(contentValue)
+                    writer.Write(contentValue)
                 End Using
             Else
                 ' File not found in the application's directory, proceed with ApplicationData folder
@@ -647,7 +654,7 @@ Public Class frmMain
                 End If
 
                 Using writer As New StreamWriter(filePath)
-                    writer.WriteLine(contentValue)
+                    writer.Write(contentValue)
                 End Using
             End If
             MessageBox.Show("Personal Content saved", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -683,7 +690,7 @@ Public Class frmMain
                 message = message.Replace(Environment.NewLine, "<br />")
 
                 Dim from As String = Variables.Globals.SoftwareEmailName & "<" & Variables.Globals.SoftwareEmail & ">"
-                Variables.Globals.sqlSend = "emailto=" & Variables.Globals.SoftwareEmail & "&emailsubject=" & subject & "&emailmessage=" & message & "&emailfrom=" & from
+                Variables.Globals.sqlSend = "emailto=" & Uri.EscapeDataString(Variables.Globals.SoftwareEmail) & "&emailsubject=" & Uri.EscapeDataString(subject) & "&emailmessage=" & Uri.EscapeDataString(message) & "&emailfrom=" & Uri.EscapeDataString(from)
                 Variables.Globals.urlSend = "https://mysoft.calranix.example/doar.php" & "?" & Variables.Globals.sqlSend
                 Variables.Globals.responseSend = client.DownloadString(Variables.Globals.urlSend)
             Catch ex As Exception
@@ -737,9 +744,10 @@ Public Class frmMain
                 If titleRegex.Success Then
                     ' Extract the desired text from the match
                     Dim titleValue As String = titleRegex.Groups(1).Value
-                    Dim indexOfPipe As Integer = scriptContent.IndexOf("|", titleRegex.Index)
-                    Dim indexOfSecondPipe As Integer = scriptContent.IndexOf("|", indexOfPipe + 1)
-                    secondSubstring = scriptContent.Substring(indexOfPipe + 1, indexOfSecondPipe - indexOfPipe - 1).Trim()
+                    Dim indexOfPipe As Integer = titleValue.IndexOf("|")
+                    Dim indexOfSecondPipe As Integer = titleValue.IndexOf("|", indexOfPipe + 1)
+                    If indexOfSecondPipe < 0 Then indexOfSecondPipe = titleValue.Length
+                    secondSubstring = titleValue.Substring(indexOfPipe + 1, indexOfSecondPipe - indexOfPipe - 1).Trim()
 
                 End If
 

@@ -110,6 +110,16 @@ Public Class ServiceTests
             Assert.Equal("Dear Noa Cohen, Your time limit of the software ended. Please contact us to renew your software subscription. Your User Id is: " & id, main.txtHodaaot.Text)
             Answer(Sub() main.Close())
         End Using
+        Dim pages = Path.Combine(Path.GetDirectoryName(Browser.LogPath()), "Service", "bin", "Debug", "net48", "www", "progrun", "alifast")
+        Directory.Move(pages, pages & ".gone")
+        Try
+            Using main = StartMain("noa@mail.example", "pass1")
+                Assert.False(main.btnGo.Enabled)
+                Answer(Sub() main.Close())
+            End Using
+        Finally
+            Directory.Move(pages & ".gone", pages)
+        End Try
     End Sub
 
     <Fact>
