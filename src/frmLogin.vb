@@ -231,10 +231,10 @@ Public Class frmLogin
                     responseSend = client.DownloadString(urlSend)
                     If responseSend = "New record" Then
                         MessageBox.Show("Registration has been successfully completed")
-                        Dim nosyEmail As String = "Welcome to the software " & Tochna
-                        Dim nosyTwoDiscription As String = "Enjoy the software " & Tochna & ". The password is: " & Sisma
+                        Dim emailSubject As String = "Welcome to the software " & Tochna
+                        Dim emailMessage As String = "Enjoy the software " & Tochna & ". The password is: " & Sisma
                         Dim emailFrom As String = SoftwareEmailName & "<" & SoftwareEmail & ">"
-                        sqlSend = "emailto=" & Uri.EscapeDataString(EmailAddress) & "&emailsubject=" & Uri.EscapeDataString(nosyEmail) & "&emailmessage=" & Uri.EscapeDataString(nosyTwoDiscription) & "&emailfrom=" & Uri.EscapeDataString(emailFrom)
+                        sqlSend = "emailto=" & Uri.EscapeDataString(EmailAddress) & "&emailsubject=" & Uri.EscapeDataString(emailSubject) & "&emailmessage=" & Uri.EscapeDataString(emailMessage) & "&emailfrom=" & Uri.EscapeDataString(emailFrom)
                         urlSend = "https://service.example/doar.php?" & sqlSend
                         responseSend = client.DownloadString(urlSend)
                         If responseSend = "Email sent!" Then
@@ -244,13 +244,13 @@ Public Class frmLogin
                             Me.Cursor = Cursors.Default
                             Exit Sub
                         End If
-                        Dim nosyEmailTwo As String = "New registration for the software " & Tochna
-                        Dim nosyTwoDiscriptionTwo As String = "New registration for the software " & Tochna & Environment.NewLine
-                        nosyTwoDiscriptionTwo = nosyTwoDiscriptionTwo & "Email: " & EmailAddress & Environment.NewLine
-                        nosyTwoDiscriptionTwo = nosyTwoDiscriptionTwo & "Full Name: " & FullName & Environment.NewLine
+                        Dim emailSubjectTwo As String = "New registration for the software " & Tochna
+                        Dim emailMessageTwo As String = "New registration for the software " & Tochna & Environment.NewLine
+                        emailMessageTwo = emailMessageTwo & "Email: " & EmailAddress & Environment.NewLine
+                        emailMessageTwo = emailMessageTwo & "Full Name: " & FullName & Environment.NewLine
 
                         Dim emailFromTwo As String = SoftwareEmailName & "<" & SoftwareEmail & ">"
-                        sqlSend = "emailto=" & Uri.EscapeDataString(SoftwareEmail) & "&emailsubject=" & Uri.EscapeDataString(nosyEmailTwo) & "&emailmessage=" & Uri.EscapeDataString(nosyTwoDiscriptionTwo) & "&emailfrom=" & Uri.EscapeDataString(emailFromTwo)
+                        sqlSend = "emailto=" & Uri.EscapeDataString(SoftwareEmail) & "&emailsubject=" & Uri.EscapeDataString(emailSubjectTwo) & "&emailmessage=" & Uri.EscapeDataString(emailMessageTwo) & "&emailfrom=" & Uri.EscapeDataString(emailFromTwo)
                         urlSend = "https://service.example/doar.php?" & sqlSend
                         responseSend = client.DownloadString(urlSend)
                         pnlLogin.Visible = True
