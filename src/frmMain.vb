@@ -739,19 +739,16 @@ Public Class frmMain
 
                 ' 2. Use regex to find "ogTitle" and take the text between the following two "|"
                 Dim titleRegex As Match = Regex.Match(scriptContent, "ogTitle"":""\s*(.*?)""")
-                Dim itemTitle As String
-                Dim secondSubstring As String = Nothing
+                Dim itemTitle As String = Nothing
                 If titleRegex.Success Then
                     ' Extract the desired text from the match
                     Dim titleValue As String = titleRegex.Groups(1).Value
                     Dim indexOfPipe As Integer = titleValue.IndexOf("|")
                     Dim indexOfSecondPipe As Integer = titleValue.IndexOf("|", indexOfPipe + 1)
                     If indexOfSecondPipe < 0 Then indexOfSecondPipe = titleValue.Length
-                    secondSubstring = titleValue.Substring(indexOfPipe + 1, indexOfSecondPipe - indexOfPipe - 1).Trim()
+                    itemTitle = titleValue.Substring(indexOfPipe + 1, indexOfSecondPipe - indexOfPipe - 1).Trim()
 
                 End If
-
-                itemTitle = secondSubstring
 
                 ' 3. Find and extract the first array element in the "imagePathList"
                 Dim startIndex As Integer = scriptContent.IndexOf("imagePathList"":[""") + "imagePathList"":[".Length
