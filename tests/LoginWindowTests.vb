@@ -1,4 +1,4 @@
-''' <summary>The login window's jobs, through its controls and handlers.</summary>
+''' <summary>What the login window does, through its controls and handlers.</summary>
 Public Class LoginWindowTests
     <Fact>
     Sub Contact_Us_shows_the_note_then_opens_the_contact_page()

@@ -1,6 +1,6 @@
 Imports System.Text
 
-''' <summary>The main window's own jobs, through its controls and handlers (its Load is not run).</summary>
+''' <summary>What the main window does itself, through its controls and handlers (its Load is not run).</summary>
 Public Class MainWindowTests
     Const Item As String = "<html><head><script>window.runParams = {""data"":{" &
         """metaDataComponent"":{""ogTitle"":""Shop | Blue Mug 300ml | AliExpress""}," &

@@ -1,4 +1,4 @@
-''' <summary>The jobs that go through the maker's services: the stand-in of stubs/start answers them.</summary>
+''' <summary>The actions that go through the maker's services: the stand-in of stubs/start answers them.</summary>
 Public Class ServiceTests
     ReadOnly NL As String = Environment.NewLine
 
